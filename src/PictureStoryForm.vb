@@ -253,6 +253,10 @@ Public Class PictureStoryForm
         templateWindow.Show()
     End Sub
 
+    Private Sub newFileButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles newFileButton.Click
+        Call newPages()
+    End Sub
+
 #End Region
 
 #Region "file"
