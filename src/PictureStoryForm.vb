@@ -347,6 +347,7 @@ Public Class PictureStoryForm
     End Sub
 
     Private Sub printButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles printButton.Click
+        Call setPage(nowPageNum)
 
         PrintDialog.PrinterSettings.MinimumPage = 1
         PrintDialog.PrinterSettings.MaximumPage = page.Count
