@@ -41,6 +41,15 @@ Module Dialogs
         Return f
     End Function
 
+    ' 1ページ目に text1、2ページ目に text2 を書き、2ページ目を画面に出した物語
+    Function TwoPageStory(ByVal text1 As String, ByVal text2 As String) As PictureStoryForm
+        Dim f As PictureStoryForm = NewShownStory()
+        f.richBox.Text = text1
+        f.insertPageButton.PerformClick()
+        f.richBox.Text = text2
+        Return f
+    End Function
+
     Function OpenTemplateWindow(ByVal f As PictureStoryForm) As TemplateForm
         f.templateButton.PerformClick()
         Return Application.OpenForms.OfType(Of TemplateForm)().Single(Function(w) w.Visible)

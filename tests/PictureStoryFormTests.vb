@@ -2,15 +2,6 @@ Imports System.IO
 
 Public Class PictureStoryFormTests
 
-    ' 1ページ目に text1、2ページ目に text2 を書き、2ページ目を画面に出した物語
-    Private Function TwoPageStory(ByVal text1 As String, ByVal text2 As String) As PictureStoryForm
-        Dim f As PictureStoryForm = NewShownStory()
-        f.richBox.Text = text1
-        f.insertPageButton.PerformClick()
-        f.richBox.Text = text2
-        Return f
-    End Function
-
     Private Function TempFile(ByVal name As String) As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(dir)

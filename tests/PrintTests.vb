@@ -4,10 +4,7 @@ Public Class PrintTests
 
     ' 2ページの物語を作り、2ページ目を画面に出したまま印刷して、印刷されたページの画像を返す
     Private Function PrintTwoPages(ByVal prepare As Action(Of Form)) As PreviewPageInfo()
-        Dim f As PictureStoryForm = NewShownStory()
-        f.richBox.Text = "Page one text"
-        f.insertPageButton.PerformClick()
-        f.richBox.Text = "Page two text"
+        Dim f As PictureStoryForm = TwoPageStory("Page one text", "Page two text")
 
         Dim preview As New PreviewPrintController
         f.PrintDocument.PrintController = preview
