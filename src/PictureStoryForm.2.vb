@@ -28,9 +28,15 @@ Public Class PictureStoryForm
         ' Cancel leaves the current picture unchanged.
         If (pictFileDialog.ShowDialog() = DialogResult.OK) Then
 
-            ' Image.FromFile keeps the file open while the image lives, and throws if the chosen
-            ' file is not a readable image.
-            pictBox.Image = Image.FromFile(pictFileDialog.FileName)
+            ' The picture is read into memory, so the file is not kept open; a file that is not
+            ' a readable image shows an error and leaves the picture unchanged.
+            Try
+                Dim oldImage As Image = pictBox.Image
+                pictBox.Image = Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(pictFileDialog.FileName)))
+                If Not oldImage Is Nothing Then oldImage.Dispose()
+            Catch
+                MessageBox.Show("画像ファイルの読込ができませんでした", "画像選択", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
 
         End If
 

@@ -20,7 +20,13 @@ Public Class PictureStoryForm
 
     Private Sub pictImageSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictImageSet.Click
         If (pictFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK) Then
-            pictBox.Image = System.Drawing.Image.FromFile(pictFileDialog.FileName)
+            Try
+                Dim oldImage As Image = pictBox.Image
+                pictBox.Image = System.Drawing.Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(pictFileDialog.FileName)))
+                oldImage.Dispose()
+            Catch
+                MessageBox.Show("画像ファイルの読込ができませんでした", "画像選択", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
         End If
     End Sub
 

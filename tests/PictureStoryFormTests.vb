@@ -77,6 +77,16 @@ Public Class PictureStoryFormTests
         Assert.Equal(New Size(1, 1), f.pictBox.Image.Size)
         f.priorPageButton.PerformClick()
         Assert.Equal(New Size(40, 30), f.pictBox.Image.Size)
+
+        ' 画像でないファイル: エラーを表示し、画像はそのまま
+        Dim text As String = TempFile("notes.txt")
+        File.WriteAllText(text, "not a picture")
+        Dim caption As String = Nothing
+        f.pictFileDialog.FileName = text
+        AcceptNextDialog(Sub(dialog) AcceptNextDialog(Sub(message) caption = message.Text))
+        f.pictImageSet.PerformClick()
+        Assert.Equal("画像選択", caption)
+        Assert.Equal(New Size(40, 30), f.pictBox.Image.Size)
         f.Close()
     End Sub
 
