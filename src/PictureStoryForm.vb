@@ -299,6 +299,7 @@ Public Class PictureStoryForm
             Try
                 fs = New System.IO.FileStream(OpenFileDialog.FileName, System.IO.FileMode.Open)
                 f = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+                f.Binder = New PageBinder
 
                 page = CType(f.Deserialize(fs), ArrayList)
                 nowPageNum = 0
@@ -314,6 +315,18 @@ Public Class PictureStoryForm
         End If
 
     End Sub
+
+    ' .psb ファイルに書かれる型のほかは、オブジェクトを作らずに読込をやめる
+    Private Class PageBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            For Each t As Type In New Type() {GetType(ArrayList), GetType(PageLoan), GetType(Image), GetType(Bitmap), GetType(Font), GetType(FontStyle), GetType(GraphicsUnit)}
+                If t.FullName = typeName Then Return t
+            Next
+            Throw New System.Runtime.Serialization.SerializationException(typeName)
+        End Function
+    End Class
 #End Region
 
 #Region "print"

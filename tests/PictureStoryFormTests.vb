@@ -172,6 +172,19 @@ Public Class PictureStoryFormTests
         Assert.Equal("ファイル開く", caption)
         Assert.Equal("2ページ目/2ページ中", g.pageViewLabel.Text)
         Assert.Equal("two", g.richBox.Text)
+
+        ' ページのほかの型のオブジェクトを持つファイルも読まない
+        Dim other As String = TempFile("other.psb")
+        Using fs As New FileStream(other, FileMode.Create)
+            Dim pages As New ArrayList From {New PageLoan With {.richBoxText = "other"}, New Version(1, 0)}
+            Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(fs, pages)
+        End Using
+        caption = Nothing
+        g.OpenFileDialog.FileName = other
+        AcceptNextDialog(Sub(dialog) AcceptNextDialog(Sub(message) caption = message.Text))
+        g.openFileButton.PerformClick()
+        Assert.Equal("ファイル開く", caption)
+        Assert.Equal("two", g.richBox.Text)
         g.Close()
     End Sub
 
