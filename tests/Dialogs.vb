@@ -19,6 +19,15 @@ Module Dialogs
         t.Start()
     End Sub
 
+    ' button でファイルのダイアログを開いて file を選び、続いて出るメッセージを閉じて、その見出しを返す
+    Function MessageCaptionAfterChoosing(ByVal dialog As FileDialog, ByVal file As String, ByVal button As Button) As String
+        Dim caption As String = Nothing
+        dialog.FileName = file
+        AcceptNextDialog(Sub(fileDialog) AcceptNextDialog(Sub(message) caption = message.Text))
+        button.PerformClick()
+        Return caption
+    End Function
+
     ' ダイアログの中のコントロール (入れ子も含む) から、型と表示文字列で探す
     Function FindControl(Of T As Control)(ByVal parent As Control, Optional ByVal text As String = Nothing) As T
         For Each c As Control In parent.Controls

@@ -81,11 +81,7 @@ Public Class PictureStoryFormTests
         ' 画像でないファイル: エラーを表示し、画像はそのまま
         Dim text As String = TempFile("notes.txt")
         File.WriteAllText(text, "not a picture")
-        Dim caption As String = Nothing
-        f.pictFileDialog.FileName = text
-        AcceptNextDialog(Sub(dialog) AcceptNextDialog(Sub(message) caption = message.Text))
-        f.pictImageSet.PerformClick()
-        Assert.Equal("画像選択", caption)
+        Assert.Equal("画像選択", MessageCaptionAfterChoosing(f.pictFileDialog, text, f.pictImageSet))
         Assert.Equal(New Size(40, 30), f.pictBox.Image.Size)
         f.Close()
     End Sub
@@ -165,11 +161,7 @@ Public Class PictureStoryFormTests
         ' 物語でないファイル: エラーを表示し、ページはそのまま
         Dim bad As String = TempFile("bad.psb")
         File.WriteAllText(bad, "not a story")
-        Dim caption As String = Nothing
-        g.OpenFileDialog.FileName = bad
-        AcceptNextDialog(Sub(dialog) AcceptNextDialog(Sub(message) caption = message.Text))
-        g.openFileButton.PerformClick()
-        Assert.Equal("ファイル開く", caption)
+        Assert.Equal("ファイル開く", MessageCaptionAfterChoosing(g.OpenFileDialog, bad, g.openFileButton))
         Assert.Equal("2ページ目/2ページ中", g.pageViewLabel.Text)
         Assert.Equal("two", g.richBox.Text)
 
@@ -179,11 +171,7 @@ Public Class PictureStoryFormTests
             Dim pages As New ArrayList From {New PageLoan With {.richBoxText = "other"}, New Version(1, 0)}
             Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(fs, pages)
         End Using
-        caption = Nothing
-        g.OpenFileDialog.FileName = other
-        AcceptNextDialog(Sub(dialog) AcceptNextDialog(Sub(message) caption = message.Text))
-        g.openFileButton.PerformClick()
-        Assert.Equal("ファイル開く", caption)
+        Assert.Equal("ファイル開く", MessageCaptionAfterChoosing(g.OpenFileDialog, other, g.openFileButton))
         Assert.Equal("two", g.richBox.Text)
         g.Close()
     End Sub
