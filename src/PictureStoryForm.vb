@@ -38,7 +38,7 @@ Public Class PictureStoryForm
         End If
     End Sub
 
-    Private Sub ayoutPanel_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles layoutPanel.Paint
+    Private Sub layoutPanel_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles layoutPanel.Paint
     End Sub
 
     Private Sub PagePanel_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PagePanel.Paint
@@ -119,17 +119,17 @@ Public Class PictureStoryForm
         setHandle()
     End Sub
 
-    Private Sub spHandle_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles layoutHandle.MouseDown
+    Private Sub layoutHandle_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles layoutHandle.MouseDown
         lhDown = True
         lhPos.X = e.X
         lhPos.Y = e.Y
     End Sub
 
-    Private Sub spHandle_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles layoutHandle.MouseUp
+    Private Sub layoutHandle_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles layoutHandle.MouseUp
         lhDown = False
     End Sub
 
-    Private Sub spHandle_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles layoutHandle.MouseMove
+    Private Sub layoutHandle_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles layoutHandle.MouseMove
         If lhDown = True Then
             If selectObjCombo.SelectedItem = "画像エリア" Then
                 If sizeRadioButton.Checked = True Then
@@ -334,7 +334,7 @@ Public Class PictureStoryForm
     Dim printStartPageNum As Integer
     Dim printEndPageNum As Integer
 
-    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
+    Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
         Dim printbrush As New System.Drawing.SolidBrush(Color.Black)
         Dim printPo As System.Drawing.RectangleF
 
@@ -389,7 +389,7 @@ Public Class PictureStoryForm
     End Sub
 #End Region
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles closeButton.Click
+    Private Sub closeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles closeButton.Click
         Me.Close()
     End Sub
 End Class
